@@ -8,7 +8,7 @@ Public Class Form1
     ''' <summary>
     ''' These paths are relative, so they depend on the working directory when the program starts.
     ''' </summary>
-    Dim inifile As String = "ini\tama.cfg"
+    Dim inifile As String = Path.Combine("ini", "tama.cfg")
     Dim filesFolder As String = "files"
 
     Dim currentDir As String
@@ -310,9 +310,10 @@ Public Class Form1
     End Sub
 
     'datagrid edit-------------------------------------------------
+    ' Mono's DataGridView never raises RowValidating, so CellValidating applies the same limit.
     Private Sub dataGridView1_RowValidating( _
     sender As Object, _
-    e As DataGridViewCellCancelEventArgs) Handles DataGridView1.RowValidating
+    e As CancelEventArgs) Handles DataGridView1.RowValidating, DataGridView1.CellValidating
 
         ' Above dataMax the row is refused and adding rows is turned off. Below dataMax adding is
         ' turned back on. At exactly dataMax nothing changes.

@@ -87,6 +87,11 @@ Public Class Form2
         MyBase.WndProc(m)
     End Sub
 
+    ' Mono does not pass WM_SIZE to WndProc, so its Resize event starts the same layout.
+    Private Sub Form2_Resize(sender As Object, e As EventArgs) Handles Me.Resize
+        If itemTextBoxs IsNot Nothing AndAlso Me.WindowState <> FormWindowState.Minimized Then itemReplace()
+    End Sub
+
 
     Sub itemReplace()
 
