@@ -76,7 +76,7 @@ Public Class Form1
             Dim fields As String() = tfp.ReadFields()
             Dim field As String
             For Each field In fields
-                DataGridView1.Item(j, i).Value = field
+                If j < DataGridView1.ColumnCount Then DataGridView1.Item(j, i).Value = field
 
                 j += 1
             Next
@@ -88,8 +88,8 @@ Public Class Form1
         tfp.Close()
 
         ' The first line of a file is the header row that fileWrite writes, so row 0 holds column
-        ' titles and is dropped here, after all lines are read.
-        DataGridView1.Rows.RemoveAt(0)
+        ' titles and is dropped here, after all lines are read. An empty file has no header row.
+        If i > 0 Then DataGridView1.Rows.RemoveAt(0)
         ' Overwrite save goes back to this path. While it is empty, save asks for a file name.
         currentDirFileName = dirfileName
     End Sub
@@ -115,7 +115,7 @@ Public Class Form1
         sw.WriteLine(s1)
 
         '↓最終行の有無で変わる
-        If DataGridView1.RowCount = dataMax Then
+        If Not DataGridView1.AllowUserToAddRows Then
             cnt = 1
         Else
             cnt = 2
@@ -147,7 +147,7 @@ Public Class Form1
         sw.Dispose()
     End Sub
 
-    Sub fileRenameWrite()
+    Function fileRenameWrite() As Boolean
         Dim sfd As New SaveFileDialog
         sfd.FileName = "tasklist.txt"
         sfd.InitialDirectory = currentDir & "\" & filesFolder
@@ -157,8 +157,10 @@ Public Class Form1
 
         If sfd.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
             fileWrite(sfd.FileName)
+            Return True
         End If
-    End Sub
+        Return False
+    End Function
 
     Private Sub replaceSaveToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles replaceSaveToolStripMenuItem.Click
         If currentDirFileName = "" Then
@@ -201,7 +203,7 @@ Public Class Form1
     'タスク管理ツールのマトリクス表示画面-------------------------------------
     Private Sub Button_saveClose_Click(sender As Object, e As EventArgs) Handles Button_saveClose.Click
         If currentDirFileName = "" Then
-            fileRenameWrite()
+            If Not fileRenameWrite() Then Exit Sub
         Else
             fileWrite(currentDirFileName)
         End If
@@ -219,7 +221,7 @@ Public Class Form1
 
         '↓最終行の有無で変わる
         Dim cnt As Integer
-        If DataGridView1.RowCount = dataMax Then
+        If Not DataGridView1.AllowUserToAddRows Then
             cnt = 1
         Else
             cnt = 2
@@ -241,7 +243,7 @@ Public Class Form1
 
         '↓最終行の有無で変わる
         Dim cnt As Integer
-        If DataGridView1.RowCount = dataMax Then
+        If Not DataGridView1.AllowUserToAddRows Then
             cnt = 1
         Else
             cnt = 2
@@ -274,7 +276,7 @@ Public Class Form1
 
         '↓最終行の有無で変わる
         Dim cnt As Integer
-        If DataGridView1.RowCount = dataMax Then
+        If Not DataGridView1.AllowUserToAddRows Then
             cnt = 1
         Else
             cnt = 2

@@ -17,14 +17,14 @@ Public Class Form2
         Dim item_y As Long      'x座標内容
         Dim item_x As Long      'y座標内容
 
-        If DataGridView1.RowCount = dataMax Then        'DataGridViewデバッグ
+        If Not DataGridView1.AllowUserToAddRows Then        'DataGridViewデバッグ
             Kosuu = 1
         Else
             Kosuu = 2
         End If
 
         ' Array upper bound is RowCount - Kosuu. With RowCount 5 this gives 4 boxes for rows 0 to
-        ' 3, so the last grid row gets no box unless RowCount equals dataMax.
+        ' 3, so the last grid row, the new row, gets no box unless adding rows is off.
         ReDim itemTextBoxs(DataGridView1.RowCount - Kosuu)      'デバッグ中の空白行分減算
 
         Me.SuspendLayout()
@@ -50,7 +50,7 @@ Public Class Form2
             AddHandler itemTextBoxs(cnt).DoubleClick, AddressOf itemTextBoxs_DoubleClick
         Next
 
-        If DataGridView1.RowCount = dataMax Then        'DataGridViewデバッグ
+        If Not DataGridView1.AllowUserToAddRows Then        'DataGridViewデバッグ
             Kosuu = 1
         Else
             Kosuu = 2
@@ -122,6 +122,7 @@ Public Class Form2
         PictureBox1.SizeMode = PictureBoxSizeMode.AutoSize
         ' The axis line was 530 pixels at a form height of 600. At height 900 it becomes 795.
         bmp = New Bitmap(PictureBox1.Image, PictureBox1.Width * 1, 530 * (Me.Height / 600))
+        PictureBox1.Image.Dispose()
         PictureBox1.Image = bmp
         PictureBox1.Location = New Point(Me.Width / 2, 20 * Me.Height / 600)
         Label_JH.Location = New Point(Me.Width / 2 + 5, 20 * Me.Height / 600 + 10)                          'x座標線ラベル 事項
@@ -131,6 +132,7 @@ Public Class Form2
         PictureBox2.SizeMode = PictureBoxSizeMode.AutoSize
         ' The axis line was 760 pixels at a form width of 800.
         bmp = New Bitmap(PictureBox2.Image, 760 * (Me.Width / 800), PictureBox2.Height * 1)
+        PictureBox2.Image.Dispose()
         PictureBox2.Image = bmp
         PictureBox2.Location = New Point(10 * Me.Width / 800, Me.Height / 2)
         Label_KH.Location = New Point(10 * Me.Width / 800 + 760 * (Me.Width / 800) - 80, Me.Height / 2 - 20)         'y座標線ラベル 事項
@@ -222,7 +224,7 @@ Public Class Form2
         DataGridView1.CurrentCell = DataGridView1.Rows(0).Cells(1)              'DataGridView初期skipバグ対策
         DataGridView1.CurrentCell = DataGridView1.Rows(0).Cells(0)              'DataGridView初期skipバグ対策
 
-        If DataGridView1.RowCount = dataMax Then        'DataGridViewデバッグ行数減算用
+        If Not DataGridView1.AllowUserToAddRows Then        'DataGridViewデバッグ行数減算用
             m = 1                                       'Form2行数
         Else
             m = 2                                       'Form2行数

@@ -296,6 +296,11 @@ Public Class JobTests
 
     <Fact>
     Public Sub SaveAndClose_SavesThenWritesTheSettingsBack()
+        AddTask(False, "1", "2", "a")
+        OnDialog(Of Form)(Sub(dlg) dlg.Close())
+        form.Button_saveClose.PerformClick()
+        Assert.True(form.Visible)
+
         Dim p = TaskFile()
         OnFileDialog(p)
         form.OpenToolStripMenuItem.PerformClick()
