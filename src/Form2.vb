@@ -12,10 +12,10 @@ Public Class Form2
 
         Dim Kosuu As Integer
 
-        Dim mag_y As Integer    'x座標（確定座標）
-        Dim mag_x As Integer    'y座標（確定座標）
-        Dim item_y As Long      'x座標内容
-        Dim item_x As Long      'y座標内容
+        Dim mag_x As Integer    'x座標（確定座標）
+        Dim mag_y As Integer    'y座標（確定座標）
+        Dim item_x As Long      'x座標内容
+        Dim item_y As Long      'y座標内容
 
         If Not DataGridView1.AllowUserToAddRows Then        'DataGridViewデバッグ
             Kosuu = 1
@@ -58,12 +58,12 @@ Public Class Form2
 
         For cnt = 0 To DataGridView1.RowCount - Kosuu
             itemTextBoxs(cnt).Text = DataGridView1.Rows(cnt).Cells(4).Value
-            ' Column 2 holds the scaled X and column 3 the scaled Y, despite the variable names.
-            item_y = DataGridView1.Rows(cnt).Cells(2).Value         'X座標取得
-            mag_y = HenkanIxtoX(item_y)                             'X座標変換（item -> 確定座標）
-            item_x = DataGridView1.Rows(cnt).Cells(3).Value         'Y座標取得
-            mag_x = HenkanIytoY(item_x)                             'Y座標変換（item -> 確定座標）
-            itemTextBoxs(cnt).Location = New Point(mag_y, mag_x)    '座標代入
+            ' Column 2 holds the scaled X and column 3 the scaled Y.
+            item_x = DataGridView1.Rows(cnt).Cells(2).Value         'X座標取得
+            mag_x = HenkanIxtoX(item_x)                             'X座標変換（item -> 確定座標）
+            item_y = DataGridView1.Rows(cnt).Cells(3).Value         'Y座標取得
+            mag_y = HenkanIytoY(item_y)                             'Y座標変換（item -> 確定座標）
+            itemTextBoxs(cnt).Location = New Point(mag_x, mag_y)    '座標代入
             itemTextBoxs(cnt).Font = New Font("MS UI Gothic", 12)
         Next
 
