@@ -29,7 +29,7 @@ Partial Class Form1
         Me.replaceSaveToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.renameSaveToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.optionToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.colseToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.closeToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.helpToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.VersionToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.DataGridView1 = New System.Windows.Forms.DataGridView()
@@ -63,7 +63,7 @@ Partial Class Form1
         '
         'fileToolStripMenuItem
         '
-        Me.fileToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.OpenToolStripMenuItem, Me.replaceSaveToolStripMenuItem, Me.renameSaveToolStripMenuItem, Me.optionToolStripMenuItem, Me.colseToolStripMenuItem})
+        Me.fileToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.OpenToolStripMenuItem, Me.replaceSaveToolStripMenuItem, Me.renameSaveToolStripMenuItem, Me.optionToolStripMenuItem, Me.closeToolStripMenuItem})
         Me.fileToolStripMenuItem.Name = "fileToolStripMenuItem"
         Me.fileToolStripMenuItem.Size = New System.Drawing.Size(53, 20)
         Me.fileToolStripMenuItem.Text = "ファイル"
@@ -92,11 +92,11 @@ Partial Class Form1
         Me.optionToolStripMenuItem.Size = New System.Drawing.Size(161, 22)
         Me.optionToolStripMenuItem.Text = "オプション"
         '
-        'colseToolStripMenuItem
+        'closeToolStripMenuItem
         '
-        Me.colseToolStripMenuItem.Name = "colseToolStripMenuItem"
-        Me.colseToolStripMenuItem.Size = New System.Drawing.Size(161, 22)
-        Me.colseToolStripMenuItem.Text = "終了"
+        Me.closeToolStripMenuItem.Name = "closeToolStripMenuItem"
+        Me.closeToolStripMenuItem.Size = New System.Drawing.Size(161, 22)
+        Me.closeToolStripMenuItem.Text = "終了"
         '
         'helpToolStripMenuItem
         '
@@ -265,7 +265,7 @@ Partial Class Form1
     Friend WithEvents fileToolStripMenuItem As ToolStripMenuItem
     Friend WithEvents OpenToolStripMenuItem As ToolStripMenuItem
     Friend WithEvents optionToolStripMenuItem As ToolStripMenuItem
-    Friend WithEvents colseToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents closeToolStripMenuItem As ToolStripMenuItem
     Friend WithEvents helpToolStripMenuItem As ToolStripMenuItem
     Friend WithEvents DataGridView1 As DataGridView
     Friend WithEvents Button_form2 As Button

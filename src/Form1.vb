@@ -189,7 +189,7 @@ Public Class Form1
 
     End Sub
 
-    Private Sub colseToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles colseToolStripMenuItem.Click
+    Private Sub closeToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles closeToolStripMenuItem.Click
         Me.Close()
     End Sub
 
