@@ -121,7 +121,7 @@ Public Class Form2
         'x座標線事項処理  
         PictureBox1.SizeMode = PictureBoxSizeMode.AutoSize
         ' The axis line was 530 pixels at a form height of 600. At height 900 it becomes 795.
-        bmp = New Bitmap(PictureBox1.Image, PictureBox1.Width * 1, 530 * (Me.Height / 600))
+        bmp = New Bitmap(PictureBox1.Image, PictureBox1.Width, 530 * (Me.Height / 600))
         PictureBox1.Image.Dispose()
         PictureBox1.Image = bmp
         PictureBox1.Location = New Point(Me.Width / 2, 20 * Me.Height / 600)
@@ -131,7 +131,7 @@ Public Class Form2
         'y座標線事項処理
         PictureBox2.SizeMode = PictureBoxSizeMode.AutoSize
         ' The axis line was 760 pixels at a form width of 800.
-        bmp = New Bitmap(PictureBox2.Image, 760 * (Me.Width / 800), PictureBox2.Height * 1)
+        bmp = New Bitmap(PictureBox2.Image, 760 * (Me.Width / 800), PictureBox2.Height)
         PictureBox2.Image.Dispose()
         PictureBox2.Image = bmp
         PictureBox2.Location = New Point(10 * Me.Width / 800, Me.Height / 2)
@@ -182,7 +182,6 @@ Public Class Form2
     End Sub
     Private Sub itemTextBoxs_DoubleClick(sender As Object, e As MouseEventArgs)
         Dim Form3t = New Form3()
-        Dim textbox_t As String                                                     'itemsテキストボックス内容
 
         ' The row index comes from the digits after "TextBox", which are 7 characters, so the name
         ' set in Form2_Load must keep that prefix.
@@ -198,8 +197,7 @@ Public Class Form2
         End If
 
         Form3t.TextBox1.Text = DataGridView1.Rows(DataGridView1_Row_val).Cells(4).Value     'Form3 内容
-        textbox_t = CType(sender, TextBox).Text
-        TextBox_naiyou.Text = textbox_t
+        TextBox_naiyou.Text = CType(sender, TextBox).Text                           'itemsテキストボックス内容
 
         Form3t.ShowDialog(Me)   'Form3 オープン
         Form3t.Dispose()        'Form3 ダイアログ終了
