@@ -38,7 +38,7 @@ Public Class Form1
             End If
             TextBox_popup.Text = popupTime
         Else
-            MsgBox("初期設定ファイルがありません。" & vbCrLf & "終了します。", 0, "エラー")
+            MsgBox("初期設定ファイルがありません。" & vbCrLf & "終了します。", MsgBoxStyle.OkOnly, "エラー")
             End
         End If
     End Sub
